@@ -1,0 +1,15 @@
+''' <summary>
+''' Start der Anwendung
+''' </summary>
+Module Program
+
+    <STAThread>
+    Sub Main(ByVal args() As String)
+        Application.EnableVisualStyles()
+        Dim frm As New FMain
+        frm.CommandLineArgs = args
+        Application.Run(frm)
+        My.Settings.Save()
+    End Sub
+
+End Module

@@ -1,0 +1,55 @@
+Imports System.Data.Common
+Imports System.IO
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Starts FMain as the program's Sub Main does, with its saved queries and layout in a folder of
+''' the test's own.
+''' </summary>
+Module TestHost
+
+    Function NewFolder() As String
+        Dim dir As String = Path.Combine(Path.GetTempPath(), "qbc-" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(dir)
+        Return dir
+    End Function
+
+    Function StartMain(ByVal folder As String, ByVal ParamArray args() As String) As FMain
+        Dim frm As New FMain
+        frm.UnsavedQueriesPath = Path.Combine(folder, "Queries")
+        frm.ProfilePath = Path.Combine(folder, "profile.xml")
+        frm.CommandLineArgs = args
+        frm.Show()
+        Pump(200)
+        Return frm
+    End Function
+
+    ''' <summary>A SQLite file with the table kunden (3 rows), and the arguments that connect to it.</summary>
+    Function SqliteArgs(ByVal folder As String) As String()
+        Dim file As String = Path.Combine(folder, "t.db")
+        Dim factory As DbProviderFactory = DbProviderFactories.GetFactory("Mono.Data.Sqlite")
+        Using con As DbConnection = factory.CreateConnection()
+            con.ConnectionString = "Data Source=" & file
+            con.Open()
+            Using cmd As DbCommand = con.CreateCommand()
+                cmd.CommandText = "create table kunden(id integer, name text); insert into kunden values (1, 'Meier'), (2, 'Müller'), (3, 'Schulz')"
+                cmd.ExecuteNonQuery()
+            End Using
+        End Using
+        Return {"-cnName", "t", "-cnProvider", "Mono.Data.Sqlite", "-cnParam", "Data Source=" & file}
+    End Function
+
+    ''' <summary>Runs the message loop for a while, as the watch threads and Invoke need it.</summary>
+    Sub Pump(ByVal milliseconds As Integer)
+        Dim until As Date = Now.AddMilliseconds(milliseconds)
+        Do
+            Application.DoEvents()
+            Threading.Thread.Sleep(10)
+        Loop While Now < until
+    End Sub
+
+    Function ActiveQuery(ByVal frm As FMain) As FQuery
+        Return DirectCast(frm.dockpan.ActiveDocument, FQuery)
+    End Function
+End Module
