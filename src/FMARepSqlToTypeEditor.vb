@@ -222,7 +222,7 @@ Public Class FMARepSqlToTypeEditor
         Select Case e.ChangedItem.PropertyDescriptor.Name
             ' The tree text is kept in step when the template name is changed in the property
             ' grid.
-            Case "NameProperty"
+            Case "Name"
                 trvTypes.SelectedNode.Text = CType(e.ChangedItem.Value, String)
         End Select
     End Sub
@@ -258,7 +258,8 @@ Public Class FMARepSqlToTypeEditor
             tree.SelectedNode = node
             If Not node Is Nothing Then
                 If TypeOf node Is SelectSqlNode Then
-                    tree.DoDragDrop(node, DragDropEffects.Move)
+                    ' Stored under the TreeNode format, which DragOver and DragDrop read.
+                    tree.DoDragDrop(New DataObject(GetType(TreeNode).FullName, node), DragDropEffects.Move)
                 End If
             End If
         End If
@@ -291,7 +292,7 @@ Public Class FMARepSqlToTypeEditor
         Dim targetNode As TreeNode = tree.GetNodeAt(targetPoint)
         Dim draggednode As TreeNode = CType(e.Data.GetData(GetType(TreeNode)), TreeNode)
         If targetNode.Parent Is Nothing AndAlso TypeOf draggednode Is SelectSqlNode AndAlso Not targetNode.Equals(draggednode.Parent) Then
-            tree.Nodes.Remove(draggednode)
+            draggednode.Remove()
             targetNode.Nodes.Add(draggednode)
             ' ElementType takes the new group's text, so the template stays in that group on the
             ' next LoadInTree.
@@ -340,7 +341,16 @@ Public Class FMARepSqlToTypeEditor
     End Sub
 
     Private Sub mnuDeleteDML_Click(sender As Object, e As EventArgs) Handles mnuDeleteDML.Click
-
+        Dim xt As XMLSqlTemplate = CType(trvTypes.SelectedNode.Parent.Tag, XMLSqlTemplate)
+        Dim idx As Integer = CInt(trvTypes.SelectedNode.Tag)
+        xt.UpdateSqls = xt.UpdateSqls.Where(Function(sql, i) i <> idx).ToArray()
+        If xt.Fields IsNot Nothing AndAlso xt.Fields.Length > idx Then xt.Fields = xt.Fields.Where(Function(fields, i) i <> idx).ToArray()
+        ' The update statements after it move up one place, so the open tabs of this template's
+        ' update statements are closed and the tree is built anew.
+        For Each qry As FQuery In m_Queries.ToArray()
+            If qry.Tag Is xt AndAlso qry.TabText Like "*.*.*" Then qry.Close()
+        Next
+        LoadInTree()
     End Sub
 
     Private Sub mnuDefineUpdateFields_Click(sender As Object, e As EventArgs) Handles mnuDefineUpdateFields.Click

@@ -9,11 +9,10 @@ Public Class FMain
     Private m_XMLSqlTemplateEditor As FMARepSqlToTypeEditor 'cached
     Private m_Args() As String
     ''' <summary>
-    ''' With these defaults profile.xml lies inside UnsavedQueriesPath, so LoadOpenQueries also
-    ''' opens it as a query tab and deletes it. The layout has already been read in New by then, and
-    ''' closing writes it again.
+    ''' The layout file lies beside UnsavedQueriesPath, not in it, so LoadOpenQueries does not open
+    ''' it as a query.
     ''' </summary>
-    Private m_ProfilePath As String = System.IO.Path.Combine(My.Computer.FileSystem.SpecialDirectories.MyDocuments, "RKV-View\Queries\profile.xml")
+    Private m_ProfilePath As String = System.IO.Path.Combine(My.Computer.FileSystem.SpecialDirectories.MyDocuments, "RKV-View\profile.xml")
     Private m_UnsavedQueriesPath As String = System.IO.Path.Combine(My.Computer.FileSystem.SpecialDirectories.MyDocuments, "RKV-View\Queries")
     Private m_HandleUnsavedQueries As Boolean = True
 
@@ -78,9 +77,8 @@ Public Class FMain
     ''' </summary>
     Public Property AllowConnections() As Boolean
         Get
-            ' The ToolStripItem.Visible getter returns False while the form is not shown, even
-            ' after this property was set to True.
-            Return tscConnections.Visible
+            ' Available is what was set; Visible stays False while the form is not shown.
+            Return tscConnections.Available
         End Get
         Set(ByVal value As Boolean)
             tscConnections.Visible = value
@@ -116,7 +114,7 @@ Public Class FMain
     ''' </summary>
     Public Property EnableAddIns() As Boolean
         Get
-            Return tsbEditConfigQueries.Visible
+            Return tsbEditConfigQueries.Available
         End Get
         Set(ByVal value As Boolean)
             tsbEditConfigQueries.Visible = value
@@ -159,17 +157,6 @@ Public Class FMain
 
         ' Fügen Sie Initialisierungen nach dem InitializeComponent()-Aufruf hinzu.
         dockpan.Theme = New WeifenLuo.WinFormsUI.Docking.VS2015ISHTheme()
-        ' The layout is restored here in the constructor, before Load. Setting ProfilePath
-        ' afterwards only changes where the layout is saved on closing.
-        Dim configFile As String = Me.m_ProfilePath
-
-        If System.IO.File.Exists(configFile) Then
-            Try
-                Me.dockpan.LoadFromXml(configFile, New WeifenLuo.WinFormsUI.Docking.DeserializeDockContent(AddressOf DeserializeDockContent))
-            Catch ex As System.Exception
-
-            End Try
-        End If
 
     End Sub
 
@@ -183,6 +170,17 @@ Public Class FMain
 
         ' ChangeStatusPanel ignores Nothing, so callers can update just one panel.
         StatusManager.UpdateInfo = New Action(Of String, String)(AddressOf ChangeStatusPanel)
+
+        ' The layout is restored here in Load, so a ProfilePath set by the caller is read too.
+        Dim configFile As String = Me.m_ProfilePath
+
+        If System.IO.File.Exists(configFile) Then
+            Try
+                Me.dockpan.LoadFromXml(configFile, New WeifenLuo.WinFormsUI.Docking.DeserializeDockContent(AddressOf DeserializeDockContent))
+            Catch ex As System.Exception
+
+            End Try
+        End If
 
         ' Saved connections load first, so a connection from the command line is added to them.
         ' Queries restored from disk open before the template editor from -sqltemplate.
@@ -224,8 +222,8 @@ Public Class FMain
 
                         If params(i) <> String.Empty Then
                             ' "Server=a;Database=b" gives {Server: a, Database: b}. A part without
-                            ' "=" or a repeated name throws. "Pwd=a=b" keeps only "a".
-                            Dim param() As String = params(i).Split("="c)
+                            ' "=" or a repeated name throws. "Pwd=a=b" keeps "a=b".
+                            Dim param() As String = params(i).Split(New Char() {"="c}, 2)
                             info.Add(param(0), param(1))
 
 
@@ -343,14 +341,14 @@ Public Class FMain
     ''' <summary>
     ''' Öffnet eine neue leere Abfrage
     ''' </summary>
-    Private Sub tsbOpenSimpleQuery_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbOpenSimpleQuery.Click
+    Private Sub tsbOpenSimpleQuery_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbOpenSimpleQuery.Click, NeueAbfrageToolStripMenuItem.Click
         Me.NewQuery()
     End Sub
 
     ''' <summary>
     ''' Ausführung der Aktuellen Abfrage
     ''' </summary>
-    Private Sub tsbRunQuery_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbRunQuery.Click
+    Private Sub tsbRunQuery_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbRunQuery.Click, AbfrageStartenToolStripMenuItem.Click
         If Not TypeOf (Me.dockpan.ActiveDocument) Is FQuery Then Exit Sub
         DirectCast(Me.dockpan.ActiveDocument, FQuery).RunQuery()
     End Sub
@@ -385,6 +383,12 @@ Public Class FMain
             Me.dockpan.SaveAsXml(m_ProfilePath)
         Catch ex As System.Exception
         End Try
+
+        ' Docked tabs get no FormClosing of their own: closing them saves their parameter values
+        ' and stops their watch threads.
+        For Each qry As FQuery In Queries
+            qry.Close()
+        Next
     End Sub
 
     ''' <summary>
@@ -394,7 +398,7 @@ Public Class FMain
         Dim dokcontent As IDockContent = Nothing
 
         Select Case persist
-            Case "MARepSQLEditor.FMARepSqlToTypeEditor"
+            Case "QueryBrowserCore.FMARepSqlToTypeEditor"
                 ' This keeps the restored editor as the cached instance, so the toolbar button
                 ' shows it again instead of creating a second one.
                 m_XMLSqlTemplateEditor = New FMARepSqlToTypeEditor

@@ -6,6 +6,7 @@ Module Program
     <STAThread>
     Sub Main(ByVal args() As String)
         Application.EnableVisualStyles()
+        ComponentModel.TypeDescriptor.AddProvider(New ExpandoTypeDescriptionProvider(), GetType(Dynamic.ExpandoObject))
         Dim frm As New FMain
         frm.CommandLineArgs = args
         Application.Run(frm)

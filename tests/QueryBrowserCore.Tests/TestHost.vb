@@ -4,10 +4,14 @@ Imports System.IO
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 ''' <summary>
-''' Starts FMain as the program's Sub Main does, with its saved queries and layout in a folder of
-''' the test's own.
+''' Starts FMain as the program's Sub Main does, with its saved queries and layout moved from the
+''' home folder into a folder of the test's own.
 ''' </summary>
 Module TestHost
+
+    Sub New()
+        ComponentModel.TypeDescriptor.AddProvider(New ExpandoTypeDescriptionProvider(), GetType(Dynamic.ExpandoObject))
+    End Sub
 
     Function NewFolder() As String
         Dim dir As String = Path.Combine(Path.GetTempPath(), "qbc-" & Guid.NewGuid().ToString("N"))
@@ -17,8 +21,9 @@ Module TestHost
 
     Function StartMain(ByVal folder As String, ByVal ParamArray args() As String) As FMain
         Dim frm As New FMain
-        frm.UnsavedQueriesPath = Path.Combine(folder, "Queries")
-        frm.ProfilePath = Path.Combine(folder, "profile.xml")
+        Dim home As String = Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments)
+        frm.UnsavedQueriesPath = frm.UnsavedQueriesPath.Replace(home, folder)
+        frm.ProfilePath = frm.ProfilePath.Replace(home, folder)
         frm.CommandLineArgs = args
         frm.Show()
         Pump(200)
@@ -47,6 +52,27 @@ Module TestHost
             Application.DoEvents()
             Threading.Thread.Sleep(10)
         Loop While Now < until
+    End Sub
+
+    ''' <summary>The row of the grid that shows the property or entry Name.</summary>
+    Function GridRow(ByVal grid As PropertyGrid, ByVal Name As String) As GridItem
+        Dim root As GridItem = grid.SelectedGridItem
+        While root.Parent IsNot Nothing
+            root = root.Parent
+        End While
+        Return Rows(root).First(Function(row) row.PropertyDescriptor IsNot Nothing AndAlso row.PropertyDescriptor.Name = Name)
+    End Function
+
+    Private Function Rows(ByVal item As GridItem) As IEnumerable(Of GridItem)
+        Return {item}.Concat(item.GridItems.Cast(Of GridItem).SelectMany(AddressOf Rows))
+    End Function
+
+    ''' <summary>Sets a value in a grid row as typing it does: the value, then PropertyValueChanged.</summary>
+    Sub TypeInGrid(ByVal grid As PropertyGrid, ByVal Name As String, ByVal Value As String)
+        Dim row As GridItem = GridRow(grid, Name)
+        Dim old As Object = row.Value
+        row.PropertyDescriptor.SetValue(grid.SelectedObject, Value)
+        grid.GetType().GetMethod("OnPropertyValueChanged", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(grid, {New PropertyValueChangedEventArgs(row, old)})
     End Sub
 
     Function ActiveQuery(ByVal frm As FMain) As FQuery

@@ -1,0 +1,48 @@
+Imports System.Data.Common
+
+Public Class MainWindowTests
+
+    <Fact>
+    Public Sub RestartRestoresTheOpenQueriesAndNoLayoutTab()
+        Dim folder As String = NewFolder()
+        Dim frm As FMain = StartMain(folder)
+        frm.NewQuery("select 42")
+        frm.Close()
+
+        Dim again As FMain = StartMain(folder)
+        Assert.Equal({"select 42"}, again.Queries.Select(Function(q) q.Query))
+        again.Close()
+    End Sub
+
+    <Fact>
+    Public Sub AllowGettersReturnWhatWasSetBeforeTheWindowIsShown()
+        Using frm As New FMain
+            frm.AllowConnections = True
+            frm.EnableAddIns = True
+            Assert.True(frm.AllowConnections)
+            Assert.True(frm.EnableAddIns)
+            frm.EnableAddIns = False
+            Assert.False(frm.EnableAddIns)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ConnectionValueWithEqualsSignStaysWhole()
+        Dim frm As FMain = StartMain(NewFolder(), "-cnName", "p", "-cnProvider", "Mono.Data.Sqlite", "-cnParam", "Data Source=x.db;Password=a=b")
+        Dim cs As New DbConnectionStringBuilder With {.ConnectionString = ConnectionManager.CurrentConnection.ConnectionString}
+        Assert.Equal("a=b", cs("Password"))
+        frm.Close()
+    End Sub
+
+    <Fact>
+    Public Sub SaveButtonRaisesSaveQueryWithTheActiveTab()
+        Dim frm As FMain = StartMain(NewFolder())
+        Dim sender As Object = Nothing
+        AddHandler frm.SaveQuery, Sub(s, e) sender = s
+        frm.NewQuery("select 1")
+        Assert.True(frm.tsbSaveQuery.Enabled)
+        frm.tsbSaveQuery.PerformClick()
+        Assert.Same(frm.Queries(0), sender)
+        frm.Close()
+    End Sub
+End Class
