@@ -2,6 +2,7 @@ Imports System.IO
 Imports SqlTemplates
 
 Public Class EditorTests
+    Inherits WindowTests
 
     Private Function Editor(ByVal frm As FMain) As FMARepSqlToTypeEditor
         Return frm.dockpan.Contents.OfType(Of FMARepSqlToTypeEditor).Single()
@@ -65,7 +66,6 @@ Public Class EditorTests
         Assert.Equal({"Dummy", "select 2"}, {back(1).ElementType, back(1).Sql})
         Assert.Equal({""}, back(1).UpdateSqls)
         Assert.Equal({"a;b;"}, back(1).Fields)
-        frm.Close()
     End Sub
 
     <Fact>
@@ -76,7 +76,6 @@ Public Class EditorTests
         ed.trvTypes.SelectedNode = Node(ed, "Kunde", "Alle")
         TypeInGrid(ed.prgSql, "Name", "Neu")
         Assert.Equal("Neu", ed.trvTypes.SelectedNode.Text)
-        frm.Close()
     End Sub
 
     <Fact>
@@ -88,6 +87,5 @@ Public Class EditorTests
 
         Dim again As FMain = StartMain(folder)
         Assert.Single(again.dockpan.Contents.OfType(Of FMARepSqlToTypeEditor))
-        again.Close()
     End Sub
 End Class

@@ -1,6 +1,7 @@
 Imports System.Data.Common
 
 Public Class MainWindowTests
+    Inherits WindowTests
 
     <Fact>
     Public Sub RestartRestoresTheOpenQueriesAndNoLayoutTab()
@@ -11,7 +12,6 @@ Public Class MainWindowTests
 
         Dim again As FMain = StartMain(folder)
         Assert.Equal({"select 42"}, again.Queries.Select(Function(q) q.Query))
-        again.Close()
     End Sub
 
     <Fact>
@@ -31,7 +31,6 @@ Public Class MainWindowTests
         Dim frm As FMain = StartMain(NewFolder(), "-cnName", "p", "-cnProvider", "Mono.Data.Sqlite", "-cnParam", "Data Source=x.db;Password=a=b")
         Dim cs As New DbConnectionStringBuilder With {.ConnectionString = ConnectionManager.CurrentConnection.ConnectionString}
         Assert.Equal("a=b", cs("Password"))
-        frm.Close()
     End Sub
 
     <Fact>
@@ -43,6 +42,5 @@ Public Class MainWindowTests
         Assert.True(frm.tsbSaveQuery.Enabled)
         frm.tsbSaveQuery.PerformClick()
         Assert.Same(frm.Queries(0), sender)
-        frm.Close()
     End Sub
 End Class

@@ -1,6 +1,7 @@
 Imports System.Reflection
 
 Public Class QueryTabTests
+    Inherits WindowTests
 
     <Fact>
     Public Sub ParameterValueFromTheGridIsBoundRememberedAndShownAgain()
@@ -23,7 +24,6 @@ Public Class QueryTabTests
         again.NewQuery("select [@Kunde] as k")
         Pump(700)
         Assert.Equal("Huber", GridRow(ActiveQuery(again).prgParam, "[@Kunde]").Value)
-        again.Close()
     End Sub
 
     <Fact>
@@ -36,6 +36,5 @@ Public Class QueryTabTests
         Pump(500)
         frm.AbfrageStartenToolStripMenuItem.PerformClick()
         Assert.Equal(3L, DirectCast(qry.dgResult.DataSource, DataTable).Rows(0)(0))
-        frm.Close()
     End Sub
 End Class

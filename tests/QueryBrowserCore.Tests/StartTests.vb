@@ -2,6 +2,7 @@ Imports System.IO
 Imports SqlTemplates
 
 Public Class StartTests
+    Inherits WindowTests
 
     <Fact>
     Public Sub NewQueryTabRunsSelectAndShowsRows()
@@ -16,7 +17,6 @@ Public Class StartTests
         Dim rows As DataTable = DirectCast(qry.dgResult.DataSource, DataTable)
         Assert.Equal({"Meier", "Müller", "Schulz"}, rows.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("name"))).ToArray())
         Assert.Equal("3 Zeile(n) betroffen.", frm.tspInfo.Text)
-        frm.Close()
     End Sub
 
     <Fact>
@@ -32,7 +32,6 @@ Public Class StartTests
         Assert.Contains("gibtsnicht", qry.txtMsg.Text)
         Assert.Same(qry.tpMsg, qry.tabResult.SelectedTab)
         Assert.Equal("Abfrage wurde mit Fehlern abgeschlossen!", frm.tspInfo.Text)
-        frm.Close()
     End Sub
 
     <Fact>
@@ -44,7 +43,6 @@ Public Class StartTests
         frm.tscConnections.SelectedIndex = 1
         Assert.Equal("Vertrieb", ConnectionManager.CurrentConnection.Name)
         Assert.Equal("Data Source=vertrieb.db", ConnectionManager.CurrentConnection.ConnectionString)
-        frm.Close()
     End Sub
 
     <Fact>

@@ -79,3 +79,15 @@ Module TestHost
         Return DirectCast(frm.dockpan.ActiveDocument, FQuery)
     End Function
 End Module
+
+''' <summary>Closes the windows a test left open, also when it failed, so their threads end.</summary>
+Public MustInherit Class WindowTests
+    Implements IDisposable
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each frm As FMain In Application.OpenForms.OfType(Of FMain).ToArray()
+            frm.Close()
+        Next
+        Pump(100)
+    End Sub
+End Class
