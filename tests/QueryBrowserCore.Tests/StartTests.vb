@@ -8,11 +8,7 @@ Public Class StartTests
     Public Sub NewQueryTabRunsSelectAndShowsRows()
         Dim folder As String = NewFolder()
         Dim frm As FMain = StartMain(folder, SqliteArgs(folder))
-        frm.tsbOpenSimpleQuery.PerformClick()
-        Dim qry As FQuery = ActiveQuery(frm)
-        qry.Query = "select * from kunden order by id"
-        Pump(500)
-        frm.tsbRunQuery.PerformClick()
+        Dim qry As FQuery = RunInNewTab(frm, "select * from kunden order by id")
 
         Dim rows As DataTable = DirectCast(qry.dgResult.DataSource, DataTable)
         Assert.Equal({"Meier", "Müller", "Schulz"}, rows.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("name"))).ToArray())
@@ -23,11 +19,7 @@ Public Class StartTests
     Public Sub BadSqlEndsInTheErrorPath()
         Dim folder As String = NewFolder()
         Dim frm As FMain = StartMain(folder, SqliteArgs(folder))
-        frm.tsbOpenSimpleQuery.PerformClick()
-        Dim qry As FQuery = ActiveQuery(frm)
-        qry.Query = "select * from gibtsnicht"
-        Pump(500)
-        frm.tsbRunQuery.PerformClick()
+        Dim qry As FQuery = RunInNewTab(frm, "select * from gibtsnicht")
 
         Assert.Contains("gibtsnicht", qry.txtMsg.Text)
         Assert.Same(qry.tpMsg, qry.tabResult.SelectedTab)

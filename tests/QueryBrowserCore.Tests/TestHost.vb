@@ -75,6 +75,16 @@ Module TestHost
         grid.GetType().GetMethod("OnPropertyValueChanged", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(grid, {New PropertyValueChangedEventArgs(row, old)})
     End Sub
 
+    ''' <summary>Opens a tab and runs Sql there with the toolbar's buttons.</summary>
+    Function RunInNewTab(ByVal frm As FMain, ByVal Sql As String) As FQuery
+        frm.tsbOpenSimpleQuery.PerformClick()
+        Dim qry As FQuery = ActiveQuery(frm)
+        qry.Query = Sql
+        Pump(500)
+        frm.tsbRunQuery.PerformClick()
+        Return qry
+    End Function
+
     Function ActiveQuery(ByVal frm As FMain) As FQuery
         Return DirectCast(frm.dockpan.ActiveDocument, FQuery)
     End Function
