@@ -1,6 +1,8 @@
 ' Stand-in for the theme of the package DockPanelSuite.ThemeVS2015 (not served here): a plain theme.
 ' It takes the working parts of DockPanelSuite's own basic theme and adds a tab strip that draws
 ' each content of a pane as a tab with its TabText; a click on a tab activates that content.
+' Under Mono the panel gets no focus messages and recomputes its ActiveDocument only when its
+' layout resumes, so the tab strip has it do so whenever the pane's active content changes.
 Imports System.Drawing.Drawing2D
 
 Namespace WeifenLuo.WinFormsUI.Docking
@@ -76,7 +78,14 @@ Namespace WeifenLuo.WinFormsUI.Docking
                 Invalidate()
             End Sub
 
+            Private m_Active As IDockContent
+
             Protected Overrides Sub OnRefreshChanges()
+                If DockPane.ActiveContent IsNot m_Active Then
+                    m_Active = DockPane.ActiveContent
+                    DockPane.DockPanel.SuspendLayout(True)
+                    DockPane.DockPanel.ResumeLayout(True, True)
+                End If
                 Invalidate()
             End Sub
 

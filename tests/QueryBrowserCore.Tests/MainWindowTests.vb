@@ -38,9 +38,16 @@ Public Class MainWindowTests
         Dim frm As FMain = StartMain(NewFolder())
         Dim sender As Object = Nothing
         AddHandler frm.SaveQuery, Sub(s, e) sender = s
-        frm.NewQuery("select 1")
+        frm.NewQuery("Kundenliste", "select 1")
+        frm.NewQuery("select 2")
         Assert.True(frm.tsbSaveQuery.Enabled)
         frm.tsbSaveQuery.PerformClick()
-        Assert.Same(frm.Queries(0), sender)
+        Assert.Equal("select 2", DirectCast(sender, FQuery).Query)
+
+        ' A click on a tab makes its content the pane's active content.
+        Dim first As FQuery = frm.Queries.Single(Function(q) q.Query = "select 1")
+        first.Pane.ActiveContent = first
+        frm.tsbSaveQuery.PerformClick()
+        Assert.Same(first, sender)
     End Sub
 End Class
