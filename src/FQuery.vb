@@ -10,7 +10,11 @@ Public Class FQuery
     Private m_LastFound As Specialized.NameValueCollection = Nothing
     Private m_StopThread As Boolean = False
 
-    Private m_ParameterValues As New Specialized.StringDictionary
+    ''' <summary>
+    ''' Shared across all query windows: one store of placeholder values by name, as saved in
+    ''' usParameterValues.
+    ''' </summary>
+    Private Shared m_ParameterValues As New Specialized.StringDictionary
 
 #End Region
 
@@ -100,9 +104,10 @@ Public Class FQuery
                     Next
                 End If
 
-                If bFound Then
+                If bFound AndAlso InvokeRequired Then
                     ' SetParameters runs on the UI thread, and m_LastFound is replaced only after
-                    ' it returns.
+                    ' it returns. Until the tab has a window handle of its own, InvokeRequired is
+                    ' False (Mono would then run it on this thread), and a later pass tries again.
                     Invoke(New Action(Of IDictionary(Of String, Object))(AddressOf SetParameters), New Object() {propertys})
                     m_LastFound = res
                 End If
@@ -119,12 +124,13 @@ Public Class FQuery
 
 
     Private Sub LoadParameterValues()
-        ' Stored as name, CR, value, CR. "[@a]\r1\r" splits into {"[@a]", "1", ""}, and the
-        ' trailing empty item is skipped by the check below.
+        ' Stored as name, CR, value, CR. "[@a]\r1\r" splits into {"[@a]", "1", ""}. Mono reads
+        ' the setting back without its trailing CRs, so a last name whose value was empty comes
+        ' without one; the loop stops before such an item. Names already held are skipped.
         Dim items() As String = My.Settings.usParameterValues.Split(vbCr)
         If items.Length > 1 Then
-            For i As Integer = 0 To items.Length - 1 Step 2
-                If items(i) <> String.Empty Then
+            For i As Integer = 0 To items.Length - 2 Step 2
+                If items(i) <> String.Empty AndAlso Not m_ParameterValues.ContainsKey(items(i)) Then
                     m_ParameterValues.Add(items(i), items(i + 1))
                 End If
             Next

@@ -6,6 +6,7 @@ Public Class QueryTabTests
     <Fact>
     Public Sub ParameterValueFromTheGridIsBoundRememberedAndShownAgain()
         Global.QueryBrowserCore.My.MySettings.Default.usParameterValues = ""
+        ForgetParameterValues()
         Dim folder As String = NewFolder()
         Dim frm As FMain = StartMain(folder, SqliteArgs(folder))
         frm.NewQuery("SELECT [@Kunde]")
@@ -14,16 +15,34 @@ Public Class QueryTabTests
         TypeInGrid(qry.prgParam, "[@Kunde]", "Huber")
         frm.tsbRunQuery.PerformClick()
         Assert.Equal("Huber", DirectCast(qry.dgResult.DataSource, DataTable).Rows(0)(0))
+        frm.NewQuery("select [@Ort]")
+        Pump(700)
+        TypeInGrid(ActiveQuery(frm).prgParam, "[@Ort]", "Bonn")
 
         Dim watch As Threading.Thread = CType(GetType(FQuery).GetField("m_SearchThread", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(qry), Threading.Thread)
         frm.Close()
         Assert.True(watch.Join(2000), "the watch thread still runs after the main window closed")
         Assert.Contains("Huber", Global.QueryBrowserCore.My.MySettings.Default.usParameterValues)
 
-        Dim again As FMain = StartMain(NewFolder())
-        again.NewQuery("select [@Kunde] as k")
+        ForgetParameterValues()
+        Dim again As FMain = StartMain(folder)
+        For Each name As String In {"[@Kunde]", "[@Ort]"}
+            Dim restored As FQuery = again.Queries.Single(Function(q) q.Query.Contains(name))
+            restored.Pane.ActiveContent = restored
+            Pump(700)
+            Assert.Equal(If(name = "[@Ort]", "Bonn", "Huber"), GridRow(restored.prgParam, name).Value)
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub SavedValuesReadBackWithoutTheirTrailingEmptyValueStillLoad()
+        ' Mono reads "[@Ort]\rBonn\r[@Id]\r\r" back without its trailing CRs.
+        Global.QueryBrowserCore.My.MySettings.Default.usParameterValues = "[@Ort]" & vbCr & "Bonn" & vbCr & "[@Id]"
+        ForgetParameterValues()
+        Dim frm As FMain = StartMain(NewFolder())
+        frm.NewQuery("select [@Ort], [@Id]")
         Pump(700)
-        Assert.Equal("Huber", GridRow(ActiveQuery(again).prgParam, "[@Kunde]").Value)
+        Assert.Equal("Bonn", GridRow(ActiveQuery(frm).prgParam, "[@Ort]").Value)
     End Sub
 
     <Fact>

@@ -75,6 +75,11 @@ Module TestHost
         grid.GetType().GetMethod("OnPropertyValueChanged", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(grid, {New PropertyValueChangedEventArgs(row, old)})
     End Sub
 
+    ''' <summary>Empties the placeholder values all tabs share, as a new start of the program has none.</summary>
+    Sub ForgetParameterValues()
+        DirectCast(GetType(FQuery).GetField("m_ParameterValues", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing), Specialized.StringDictionary).Clear()
+    End Sub
+
     ''' <summary>Opens a tab and runs Sql there with the toolbar's buttons.</summary>
     Function RunInNewTab(ByVal frm As FMain, ByVal Sql As String) As FQuery
         frm.tsbOpenSimpleQuery.PerformClick()
