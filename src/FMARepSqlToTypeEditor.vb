@@ -214,6 +214,11 @@ Public Class FMARepSqlToTypeEditor
                 CType(subnode.Tag, XMLSqlTemplate).ElementType = e.Label
             End If
         Next
+        ' A template node's label is the template's Name, as a rename in the property grid sets it.
+        If TypeOf e.Node.Tag Is XMLSqlTemplate Then
+            CType(e.Node.Tag, XMLSqlTemplate).Name = e.Label
+            prgSql.Refresh()
+        End If
 
         e.Node.Text = e.Label
     End Sub

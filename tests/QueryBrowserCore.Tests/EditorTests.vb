@@ -69,6 +69,21 @@ Public Class EditorTests
     End Sub
 
     <Fact>
+    Public Sub LabelEditOfATemplateRenamesItInTheSavedFile()
+        Dim folder As String = NewFolder()
+        Dim file As String = Path.Combine(folder, "a.sqltemplate")
+        Dim frm As FMain = StartWithTemplate(folder, file)
+        Dim ed As FMARepSqlToTypeEditor = Editor(frm)
+        Dim templ As TreeNode = Node(ed, "Kunde", "Alle")
+        ed.trvTypes.SelectedNode = templ
+        Dim afterEdit As Reflection.MethodInfo = GetType(TreeView).GetMethod("OnAfterLabelEdit", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        afterEdit.Invoke(ed.trvTypes, {New NodeLabelEditEventArgs(templ, "Neu")})
+        Assert.Equal("Neu", GridRow(ed.prgSql, "Name").Value)
+        ed.tsbSave.PerformClick()
+        Assert.Equal("Neu", SqlTemplates.SqlTemplates.OpenXML(file).Single().Name)
+    End Sub
+
+    <Fact>
     Public Sub TreeTextFollowsARenameInTheGrid()
         Dim folder As String = NewFolder()
         Dim frm As FMain = StartWithTemplate(folder, Path.Combine(folder, "a.sqltemplate"))
