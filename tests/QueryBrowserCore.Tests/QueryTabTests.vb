@@ -26,11 +26,11 @@ Public Class QueryTabTests
 
         ForgetParameterValues()
         Dim again As FMain = StartMain(folder)
-        For Each name As String In {"[@Kunde]", "[@Ort]"}
-            Dim restored As FQuery = again.Queries.Single(Function(q) q.Query.Contains(name))
+        For Each typed As KeyValuePair(Of String, String) In New Dictionary(Of String, String) From {{"[@Kunde]", "Huber"}, {"[@Ort]", "Bonn"}}
+            Dim restored As FQuery = again.Queries.Single(Function(q) q.Query.Contains(typed.Key))
             restored.Pane.ActiveContent = restored
             Pump(700)
-            Assert.Equal(If(name = "[@Ort]", "Bonn", "Huber"), GridRow(restored.prgParam, name).Value)
+            Assert.Equal(typed.Value, GridRow(restored.prgParam, typed.Key).Value)
         Next
     End Sub
 
