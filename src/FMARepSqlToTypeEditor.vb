@@ -105,8 +105,9 @@ Public Class FMARepSqlToTypeEditor
         For Each qry As FQuery In m_Queries
             Dim templ As XMLSqlTemplate = CType(qry.Tag, XMLSqlTemplate)
             ' A tab titled "Type.Name" edits the main Sql, and "Type.Name.Update N" edits an
-            ' update statement. The two dots are what tell them apart.
-            If qry.TabText Like "*.*.*" Then
+            ' update statement. The ".Update N" ending tells them apart, as Type and Name may hold
+            ' dots of their own.
+            If qry.TabText Like "*.*.Update #*" Then
                 ' The text after the last space is the 1-based number, so "Update 3" writes
                 ' UpdateSqls(2).
                 Dim changedfield As String = qry.TabText.Substring(qry.TabText.LastIndexOf(" ") + 1)
@@ -241,7 +242,7 @@ Public Class FMARepSqlToTypeEditor
         Dim qry As FQuery = CType(sender, FQuery)
         If Not qry.Tag Is Nothing Then
             Dim tempsql As XMLSqlTemplate = CType(qry.Tag, XMLSqlTemplate)
-            If qry.TabText Like "*.*.*" Then
+            If qry.TabText Like "*.*.Update #*" Then
                 ' Same parsing as in SaveXML. InStrRev is 1-based, so Substring starts just after
                 ' the last space.
                 Dim changedfield As String = qry.TabText.Substring(InStrRev(qry.TabText, " "))
@@ -353,7 +354,7 @@ Public Class FMARepSqlToTypeEditor
         ' The update statements after it move up one place, so the open tabs of this template's
         ' update statements are closed and the tree is built anew.
         For Each qry As FQuery In m_Queries.ToArray()
-            If qry.Tag Is xt AndAlso qry.TabText Like "*.*.*" Then qry.Close()
+            If qry.Tag Is xt AndAlso qry.TabText Like "*.*.Update #*" Then qry.Close()
         Next
         LoadInTree()
     End Sub

@@ -19,7 +19,7 @@ Public Class EditorTests
     End Function
 
     Private Function StartWithTemplate(ByVal folder As String, ByVal file As String) As FMain
-        Dim templ As New XMLSqlTemplate With {.Id = 1, .Name = "Alle", .ElementType = "Kunde", .Sql = "select 1", .UpdateSqls = {"update a", "update b"}, .Fields = {"x;", "y;"}}
+        Dim templ As New XMLSqlTemplate With {.Id = 1, .Name = "Alle", .ElementType = "dbo.Kunde", .Sql = "select 1", .UpdateSqls = {"update a", "update b"}, .Fields = {"x;", "y;"}}
         SqlTemplates.SqlTemplates.SaveXML(file, New List(Of XMLSqlTemplate) From {templ})
         Return StartMain(folder, "-sqltemplate", file)
     End Function
@@ -54,13 +54,17 @@ Public Class EditorTests
         doubleClick.Invoke(ed.trvTypes, {New TreeNodeMouseClickEventArgs(Node(ed, "Dummy", "DummySQL"), MouseButtons.Left, 2, 0, 0)})
         Assert.Equal("Dummy.DummySQL", ActiveQuery(frm).TabText)
         ActiveQuery(frm).Query = "select 2"
+        ' A main tab whose element type holds a dot, "dbo.Kunde.Alle".
+        doubleClick.Invoke(ed.trvTypes, {New TreeNodeMouseClickEventArgs(Node(ed, "dbo.Kunde", "Alle"), MouseButtons.Left, 2, 0, 0)})
+        ActiveQuery(frm).Query = "select 3"
 
-        ed.trvTypes.SelectedNode = Node(ed, "Kunde", "Alle", "Update 1")
+        ed.trvTypes.SelectedNode = Node(ed, "dbo.Kunde", "Alle", "Update 1")
         ed.mnuDeleteDML.PerformClick()
         ed.tsbSave.PerformClick()
 
         Dim back As List(Of XMLSqlTemplate) = SqlTemplates.SqlTemplates.OpenXML(file)
         Assert.Equal({"Alle", "DummySQL"}, back.Select(Function(t) t.Name))
+        Assert.Equal("select 3", back(0).Sql)
         Assert.Equal({"update b"}, back(0).UpdateSqls)
         Assert.Equal({"y;"}, back(0).Fields)
         Assert.Equal({"Dummy", "select 2"}, {back(1).ElementType, back(1).Sql})
@@ -74,7 +78,7 @@ Public Class EditorTests
         Dim file As String = Path.Combine(folder, "a.sqltemplate")
         Dim frm As FMain = StartWithTemplate(folder, file)
         Dim ed As FMARepSqlToTypeEditor = Editor(frm)
-        Dim templ As TreeNode = Node(ed, "Kunde", "Alle")
+        Dim templ As TreeNode = Node(ed, "dbo.Kunde", "Alle")
         ed.trvTypes.SelectedNode = templ
         Dim afterEdit As Reflection.MethodInfo = GetType(TreeView).GetMethod("OnAfterLabelEdit", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
         afterEdit.Invoke(ed.trvTypes, {New NodeLabelEditEventArgs(templ, "Neu")})
@@ -88,7 +92,7 @@ Public Class EditorTests
         Dim folder As String = NewFolder()
         Dim frm As FMain = StartWithTemplate(folder, Path.Combine(folder, "a.sqltemplate"))
         Dim ed As FMARepSqlToTypeEditor = Editor(frm)
-        ed.trvTypes.SelectedNode = Node(ed, "Kunde", "Alle")
+        ed.trvTypes.SelectedNode = Node(ed, "dbo.Kunde", "Alle")
         TypeInGrid(ed.prgSql, "Name", "Neu")
         Assert.Equal("Neu", ed.trvTypes.SelectedNode.Text)
     End Sub
