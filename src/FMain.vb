@@ -330,8 +330,13 @@ Public Class FMain
             For Each frm As IDockContent In dockpan.Documents
                 If TypeOf frm Is FQuery Then
                     ' The file name is the tab text, so tabs with the same text overwrite each
-                    ' other and only the last one is kept.
-                    IO.File.WriteAllText(IO.Path.Combine(dir, DirectCast(frm, FQuery).TabText), DirectCast(frm, FQuery).Query)
+                    ' other and only the last one is kept. A tab whose text is no file name is
+                    ' reported, and the others and the layout are still saved.
+                    Try
+                        IO.File.WriteAllText(IO.Path.Combine(dir, DirectCast(frm, FQuery).TabText), DirectCast(frm, FQuery).Query)
+                    Catch ex As Exception
+                        MessageBox.Show(ex.Message, DirectCast(frm, FQuery).TabText)
+                    End Try
                 End If
             Next
         End If

@@ -1,4 +1,5 @@
 Imports System.Data.Common
+Imports System.IO
 
 Public Class MainWindowTests
     Inherits WindowTests
@@ -7,8 +8,22 @@ Public Class MainWindowTests
     Public Sub RestartRestoresTheOpenQueriesAndNoLayoutTab()
         Dim folder As String = NewFolder()
         Dim frm As FMain = StartMain(folder)
+        ' A tab whose text is no file name: its error is shown, and the rest is still saved.
+        frm.NewQuery("Kunden/Orte", "select 1")
         frm.NewQuery("select 42")
+        Dim shown As String = Nothing
+        Dim answer As New Timer With {.Interval = 100}
+        AddHandler answer.Tick, Sub()
+                                    Dim box As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.GetType().Name = "MessageBoxForm")
+                                    If box Is Nothing Then Return
+                                    answer.Stop()
+                                    shown = box.Text
+                                    box.Close()
+                                End Sub
+        answer.Start()
         frm.Close()
+        Assert.Equal("Kunden/Orte", shown)
+        Assert.True(File.Exists(frm.ProfilePath))
 
         Dim again As FMain = StartMain(folder)
         Assert.Equal({"select 42"}, again.Queries.Select(Function(q) q.Query))
