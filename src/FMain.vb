@@ -215,7 +215,7 @@ Public Class FMain
                     Dim n As String = m_Options("-cnName")
                     Dim prov As String = m_Options("-cnProvider")
                     ' -cnParam must come with -cnName. Without it Split fails, and the outer Catch
-                    ' ends all processing, so -sqltemplate is skipped too.
+                    ' shows the error and ends all processing, so -sqltemplate is skipped too.
                     Dim params() As String = m_Options("-cnParam").Split(";"c)
                     Dim info As Dictionary(Of String, String) = New Dictionary(Of String, String)
                     For i As Integer = 0 To params.Length - 1
@@ -251,7 +251,7 @@ Public Class FMain
             End If
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
 
     End Sub
@@ -363,8 +363,9 @@ Public Class FMain
     ''' </summary>
     Private Sub tsbEditConnection_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tsbEditConnection.Click
 
-        Dim cons As New FConnections
-        cons.ShowDialog()
+        Using cons As New FConnections
+            cons.ShowDialog()
+        End Using
     End Sub
 
     ''' <summary>

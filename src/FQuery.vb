@@ -7,7 +7,7 @@ Public Class FQuery
     ''' </summary>
     Private Shared m_Count As Integer = 1
     Private m_SearchThread As Threading.Thread
-    Private m_LastFound As Specialized.NameValueCollection = Nothing
+    Private m_LastFound As New Specialized.NameValueCollection
     Private m_StopThread As Boolean = False
 
     ''' <summary>
@@ -78,10 +78,13 @@ Public Class FQuery
 
                         ' Names seen for the first time get an empty value, so every found name
                         ' has an entry that SaveParameterValues persists.
-                        If Not m_ParameterValues.ContainsKey(match.Value) Then
-                            m_ParameterValues.Add(match.Value, "")
-                        End If
-                        propertys.Add(match.Value, m_ParameterValues(match.Value))
+                        ' The store is shared with the other tabs' threads and the UI thread.
+                        SyncLock m_ParameterValues
+                            If Not m_ParameterValues.ContainsKey(match.Value) Then
+                                m_ParameterValues.Add(match.Value, "")
+                            End If
+                            propertys.Add(match.Value, m_ParameterValues(match.Value))
+                        End SyncLock
                     End If
                     match = match.NextMatch
                 End While
@@ -129,27 +132,33 @@ Public Class FQuery
         ' without one; the loop stops before such an item. Names already held are skipped.
         Dim items() As String = My.Settings.usParameterValues.Split(vbCr)
         If items.Length > 1 Then
-            For i As Integer = 0 To items.Length - 2 Step 2
-                If items(i) <> String.Empty AndAlso Not m_ParameterValues.ContainsKey(items(i)) Then
-                    m_ParameterValues.Add(items(i), items(i + 1))
-                End If
-            Next
+            SyncLock m_ParameterValues
+                For i As Integer = 0 To items.Length - 2 Step 2
+                    If items(i) <> String.Empty AndAlso Not m_ParameterValues.ContainsKey(items(i)) Then
+                        m_ParameterValues.Add(items(i), items(i + 1))
+                    End If
+                Next
+            End SyncLock
         End If
     End Sub
 
     Private Sub SaveParameterValues()
         Dim str As String = ""
-        For Each key As String In m_ParameterValues.Keys
-            str &= key & vbCr & m_ParameterValues(key) & vbCr
-        Next
+        SyncLock m_ParameterValues
+            For Each key As String In m_ParameterValues.Keys
+                str &= key & vbCr & m_ParameterValues(key) & vbCr
+            Next
+        End SyncLock
         My.Settings.usParameterValues = str
     End Sub
 
     Private Sub PropertyGrid1_PropertyValueChanged(s As Object, e As System.Windows.Forms.PropertyValueChangedEventArgs) Handles prgParam.PropertyValueChanged
         ' Only names already collected by the watch thread are stored.
-        If m_ParameterValues.ContainsKey(e.ChangedItem.PropertyDescriptor.Name) Then
-            m_ParameterValues(e.ChangedItem.PropertyDescriptor.Name) = CStr(e.ChangedItem.Value)
-        End If
+        SyncLock m_ParameterValues
+            If m_ParameterValues.ContainsKey(e.ChangedItem.PropertyDescriptor.Name) Then
+                m_ParameterValues(e.ChangedItem.PropertyDescriptor.Name) = CStr(e.ChangedItem.Value)
+            End If
+        End SyncLock
     End Sub
 #End Region
 
