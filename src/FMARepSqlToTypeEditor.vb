@@ -2,6 +2,11 @@ Imports SqlTemplates
 
 Public Class FMARepSqlToTypeEditor
     Public Const SQLTemplateExtension As String = ".sqltemplate"
+    ''' <summary>
+    ''' Title of a tab that edits an update statement, "Type.Name.Update N". Type and Name may hold
+    ''' dots of their own, so the ".Update N" ending is what tells it from a "Type.Name" tab.
+    ''' </summary>
+    Private Const UpdateTabPattern As String = "*.*.Update #*"
 
     Public Sub New()
         MyBase.New()
@@ -105,9 +110,8 @@ Public Class FMARepSqlToTypeEditor
         For Each qry As FQuery In m_Queries
             Dim templ As XMLSqlTemplate = CType(qry.Tag, XMLSqlTemplate)
             ' A tab titled "Type.Name" edits the main Sql, and "Type.Name.Update N" edits an
-            ' update statement. The ".Update N" ending tells them apart, as Type and Name may hold
-            ' dots of their own.
-            If qry.TabText Like "*.*.Update #*" Then
+            ' update statement.
+            If qry.TabText Like UpdateTabPattern Then
                 ' The text after the last space is the 1-based number, so "Update 3" writes
                 ' UpdateSqls(2).
                 Dim changedfield As String = qry.TabText.Substring(qry.TabText.LastIndexOf(" ") + 1)
@@ -242,7 +246,7 @@ Public Class FMARepSqlToTypeEditor
         Dim qry As FQuery = CType(sender, FQuery)
         If Not qry.Tag Is Nothing Then
             Dim tempsql As XMLSqlTemplate = CType(qry.Tag, XMLSqlTemplate)
-            If qry.TabText Like "*.*.Update #*" Then
+            If qry.TabText Like UpdateTabPattern Then
                 ' Same parsing as in SaveXML. InStrRev is 1-based, so Substring starts just after
                 ' the last space.
                 Dim changedfield As String = qry.TabText.Substring(InStrRev(qry.TabText, " "))
@@ -354,7 +358,7 @@ Public Class FMARepSqlToTypeEditor
         ' The update statements after it move up one place, so the open tabs of this template's
         ' update statements are closed and the tree is built anew.
         For Each qry As FQuery In m_Queries.ToArray()
-            If qry.Tag Is xt AndAlso qry.TabText Like "*.*.Update #*" Then qry.Close()
+            If qry.Tag Is xt AndAlso qry.TabText Like UpdateTabPattern Then qry.Close()
         Next
         LoadInTree()
     End Sub
