@@ -74,7 +74,7 @@ Public Class FQuery
 
                 While match.Success
                     If res(match.Value) Is Nothing Then
-                        res.Add(match.Value, IIf(m_LastFound Is Nothing OrElse m_LastFound(match.Value) Is Nothing, "Found", match.Value))
+                        res.Add(match.Value, IIf(m_LastFound(match.Value) Is Nothing, "Found", match.Value))
 
                         ' Names seen for the first time get an empty value, so every found name
                         ' has an entry that SaveParameterValues persists.
@@ -88,8 +88,6 @@ Public Class FQuery
                     End If
                     match = match.NextMatch
                 End While
-
-                If m_LastFound Is Nothing Then m_LastFound = New Specialized.NameValueCollection
 
                 ' The grid is rebuilt only when the count changes or a name appears that the last
                 ' pass did not have. Renaming [@a] to [@b] keeps the count at 1 but still triggers
