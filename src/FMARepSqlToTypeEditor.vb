@@ -274,10 +274,10 @@ Public Class FMARepSqlToTypeEditor
             End If
         End If
     End Sub
-    Private Sub treeOne_MouseDown(ByVal sender As System.Object, ByVal e As MouseEventArgs) Handles trvTypes.MouseDown
+    Private Sub trvTypes_MouseDown(ByVal sender As System.Object, ByVal e As MouseEventArgs) Handles trvTypes.MouseDown
     End Sub
 
-    Private Sub treeTwo_DragOver(ByVal sender As System.Object, ByVal e As DragEventArgs) Handles trvTypes.DragOver
+    Private Sub trvTypes_DragOver(ByVal sender As System.Object, ByVal e As DragEventArgs) Handles trvTypes.DragOver
         Dim tree As TreeView = CType(sender, TreeView)
         Dim targetPoint As Point = New Point(e.X, e.Y)
         ' Drag coordinates are screen coordinates and must be converted before hit-testing.
@@ -295,7 +295,7 @@ Public Class FMARepSqlToTypeEditor
         End If
     End Sub
 
-    Private Sub treeTwo_DragDrop(ByVal sender As System.Object, ByVal e As DragEventArgs) Handles trvTypes.DragDrop
+    Private Sub trvTypes_DragDrop(ByVal sender As System.Object, ByVal e As DragEventArgs) Handles trvTypes.DragDrop
         Dim tree As TreeView = CType(sender, TreeView)
         Dim targetPoint As Point = New Point(e.X, e.Y)
         targetPoint = tree.PointToClient(targetPoint)

@@ -419,7 +419,7 @@ Public Class FMain
     ''' <summary>
     ''' Event zum Sichern der offenen Query
     ''' </summary>
-    Private Sub tsbInjectQuery_Click(ByVal sender As System.Object, ByVal e As EventArgs) Handles tsbSaveQuery.Click
+    Private Sub tsbSaveQuery_Click(ByVal sender As System.Object, ByVal e As EventArgs) Handles tsbSaveQuery.Click
         ' The sender is the active document, not this form.
         RaiseEvent SaveQuery(Me.dockpan.ActiveDocument, EventArgs.Empty)
     End Sub

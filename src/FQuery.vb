@@ -26,7 +26,7 @@ Public Class FQuery
         m_Count += 1
 
         LoadParameterValues()
-        AddHandler txtQuery.KeyDown, AddressOf txtQuery_KeyPress
+        AddHandler txtQuery.KeyDown, AddressOf txtQuery_KeyDown
 
         AddHandler txtQuery.TextChanged, AddressOf OnTextAreaTextChanged
     End Sub
@@ -150,7 +150,7 @@ Public Class FQuery
         My.Settings.usParameterValues = str
     End Sub
 
-    Private Sub PropertyGrid1_PropertyValueChanged(s As Object, e As System.Windows.Forms.PropertyValueChangedEventArgs) Handles prgParam.PropertyValueChanged
+    Private Sub prgParam_PropertyValueChanged(s As Object, e As System.Windows.Forms.PropertyValueChangedEventArgs) Handles prgParam.PropertyValueChanged
         ' Only names already collected by the watch thread are stored.
         SyncLock m_ParameterValues
             If m_ParameterValues.ContainsKey(e.ChangedItem.PropertyDescriptor.Name) Then
@@ -211,7 +211,7 @@ Public Class FQuery
     Private Sub txtQuery_ActiveTextAreaControlChanged(sender As Object, e As EventArgs)
     End Sub
 
-    Private Sub txtQuery_KeyPress(sender As Object, e As KeyEventArgs)
+    Private Sub txtQuery_KeyDown(sender As Object, e As KeyEventArgs)
         If e.KeyCode = Keys.F5 Then
             RunQuery()
         End If
