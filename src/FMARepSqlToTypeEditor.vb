@@ -76,10 +76,10 @@ Public Class FMARepSqlToTypeEditor
     End Sub
 
     Private Sub mnuAddTemplate_Click(sender As Object, e As EventArgs) Handles mnuAddTemplate.Click
-        Dim sqlsql As XMLSqlTemplate = New XMLSqlTemplate
-        sqlsql.ElementType = "Dummy"
-        sqlsql.Name = "DummySQL"
-        m_Templates.Add(sqlsql)
+        Dim template As XMLSqlTemplate = New XMLSqlTemplate
+        template.ElementType = "Dummy"
+        template.Name = "DummySQL"
+        m_Templates.Add(template)
         LoadInTree()
     End Sub
 
@@ -133,19 +133,19 @@ Public Class FMARepSqlToTypeEditor
         For Each element In Elements
             Dim etn As TreeNode = trvTypes.Nodes.Add(element.ElementType)
             etn.Tag = element
-            For Each sqlsql As XMLSqlTemplate In element.Elements
-                Dim snode As SelectSqlNode = New SelectSqlNode With {.Name = CStr(sqlsql.Id), .Text = sqlsql.Name}
+            For Each template As XMLSqlTemplate In element.Elements
+                Dim snode As SelectSqlNode = New SelectSqlNode With {.Name = CStr(template.Id), .Text = template.Name}
                 etn.Nodes.Add(snode)
-                snode.Tag = sqlsql
-                snode.ToolTipText = sqlsql.DisplayName
-                If Not sqlsql.UpdateSqls Is Nothing AndAlso sqlsql.UpdateSqls.Length > 0 Then
-                    For ctr As Integer = 0 To sqlsql.UpdateSqls.Length - 1
+                snode.Tag = template
+                snode.ToolTipText = template.DisplayName
+                If Not template.UpdateSqls Is Nothing AndAlso template.UpdateSqls.Length > 0 Then
+                    For ctr As Integer = 0 To template.UpdateSqls.Length - 1
                         ' Name carries the zero-based index while Text is 1-based. For Id 7 and
                         ' ctr 0 this gives Name "7_DML_0" and Text "Update 1". Tag holds the same
                         ' zero-based index.
-                        Dim updatenode As DMLSqlNode = New DMLSqlNode With {.Name = sqlsql.Id & "_DML_" & ctr, .Text = "Update " & ctr + 1}
+                        Dim updatenode As DMLSqlNode = New DMLSqlNode With {.Name = template.Id & "_DML_" & ctr, .Text = "Update " & ctr + 1}
                         updatenode.Tag = ctr
-                        updatenode.ToolTipText = sqlsql.UpdateSqls(ctr)
+                        updatenode.ToolTipText = template.UpdateSqls(ctr)
                         snode.Nodes.Add(updatenode)
                     Next
                 End If
@@ -239,7 +239,7 @@ Public Class FMARepSqlToTypeEditor
 
     Private Sub QueryFormClosing(sender As Object, e As FormClosingEventArgs)
         Dim qry As FQuery = CType(sender, FQuery) 'Closed query
-        m_Queries.Remove(CType(sender, FQuery))
+        m_Queries.Remove(qry)
     End Sub
 
     Private Sub QueryTextChanged(sender As Object, e As EventArgs)
