@@ -25,7 +25,7 @@ Partial Class FMain
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(FMain))
         Me.dockpan = New WeifenLuo.WinFormsUI.Docking.DockPanel()
         Me.MenuStrip1 = New System.Windows.Forms.MenuStrip()
-        Me.ToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.DateiToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.NeueAbfrageToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.AbfrageToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.AbfrageStartenToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
@@ -62,19 +62,19 @@ Partial Class FMain
         '
         'MenuStrip1
         '
-        Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripMenuItem1, Me.AbfrageToolStripMenuItem})
+        Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.DateiToolStripMenuItem, Me.AbfrageToolStripMenuItem})
         Me.MenuStrip1.Location = New System.Drawing.Point(0, 0)
         Me.MenuStrip1.Name = "MenuStrip1"
         Me.MenuStrip1.Size = New System.Drawing.Size(733, 24)
         Me.MenuStrip1.TabIndex = 2
         Me.MenuStrip1.Text = "MenuStrip1"
         '
-        'ToolStripMenuItem1
+        'DateiToolStripMenuItem
         '
-        Me.ToolStripMenuItem1.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.NeueAbfrageToolStripMenuItem})
-        Me.ToolStripMenuItem1.Name = "ToolStripMenuItem1"
-        Me.ToolStripMenuItem1.Size = New System.Drawing.Size(46, 20)
-        Me.ToolStripMenuItem1.Text = "Datei"
+        Me.DateiToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.NeueAbfrageToolStripMenuItem})
+        Me.DateiToolStripMenuItem.Name = "DateiToolStripMenuItem"
+        Me.DateiToolStripMenuItem.Size = New System.Drawing.Size(46, 20)
+        Me.DateiToolStripMenuItem.Text = "Datei"
         '
         'NeueAbfrageToolStripMenuItem
         '
@@ -256,7 +256,7 @@ Partial Class FMain
     Friend WithEvents tsbEditConnection As System.Windows.Forms.ToolStripButton
     Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents tsbEditConfigQueries As System.Windows.Forms.ToolStripButton
-    Friend WithEvents ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DateiToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents NeueAbfrageToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents AbfrageToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents AbfrageStartenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
