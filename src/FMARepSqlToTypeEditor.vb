@@ -115,7 +115,7 @@ Public Class FMARepSqlToTypeEditor
                 ' The text after the last space is the 1-based number, so "Update 3" writes
                 ' UpdateSqls(2).
                 Dim changedfield As String = qry.TabText.Substring(qry.TabText.LastIndexOf(" ") + 1)
-                Dim changedindex As Integer = CInt(CDbl(changedfield) - 1)
+                Dim changedindex As Integer = CInt(changedfield) - 1
                 templ.UpdateSqls(changedindex) = qry.Query
             Else
                 templ.Sql = qry.Query
@@ -250,7 +250,7 @@ Public Class FMARepSqlToTypeEditor
                 ' Same parsing as in SaveXML. InStrRev is 1-based, so Substring starts just after
                 ' the last space.
                 Dim changedfield As String = qry.TabText.Substring(InStrRev(qry.TabText, " "))
-                Dim changedindex As Integer = CInt(CDbl(changedfield) - 1)
+                Dim changedindex As Integer = CInt(changedfield) - 1
                 tempsql.UpdateSqls(changedindex) = qry.Query
             Else
                 tempsql.Sql = qry.Query
